@@ -4,7 +4,7 @@ Namespace WELVOTIA.网络
 ''' <summary>
 ''' Wraps SmtpClient so that mail is sent without exceptions reaching the caller.
 ''' </summary>
-Class 电子邮件
+Public Class 电子邮件
 
 #Region "传递信息"
 

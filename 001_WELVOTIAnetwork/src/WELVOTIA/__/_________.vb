@@ -275,7 +275,7 @@ Public Class 网页相关
             '将Cookie保存到集合中
             myhtml.CookieContainer_发送 = myCookieContainer
             myhtml.CookieCollection_接收 = myHttpWebResponse.Cookies
-            myhtml.解析值 = 解析响应(DateByte, 编码)
+            myhtml.解析值 = 解析响应(DateByte, myhtml.返回格式, 编码)
             myMemoryStream.Close()
             myHttpWebResponse.Close()
             myHttpWebRequest.Abort()
