@@ -163,8 +163,9 @@ Public Class U_建筑信息
 
                         剩余时间 = 剩余时间
 
-                        ' Cell 3 is what the 爆仓计时 column shows.
-                        ListView_ZiYuan.Items(i).SubItems.Add(剩余时间 & ":" & 临时时间.ToString("mm':'ss"))
+                        ' Cell 3 is what the 爆仓计时 column shows: whole hours, then minutes and
+                        ' seconds, so 2.5 hours reads "2:30:00".
+                        ListView_ZiYuan.Items(i).SubItems.Add(Fix(剩余时间) & ":" & 临时时间.ToString("mm':'ss"))
                         ' Cell 4 has no column, so its tick count is hidden state that later ticks
                         ' decrement.
                         ListView_ZiYuan.Items(i).SubItems.Add(临时时间.Ticks)
@@ -194,9 +195,9 @@ Public Class U_建筑信息
                             ListView_ZiYuan.Items(i).BackColor = 资源爆仓颜色
                         Else
                             Dim 分秒 As String = 时间变量.ToString("mm':'ss")
-                            ' Hours are rebuilt from the offset's day and year parts, so
-                            ' countdowns longer than a day still show as hours.
-                            Dim 小时 As Long = 时间变量.Hour + 时间变量.Day * 24 + (时间变量.Year - 2000) * 365 * 24
+                            ' Hours are rebuilt from the days since the baseline (DayOfYear - 1)
+                            ' and the year part, so countdowns longer than a day still show as hours.
+                            Dim 小时 As Long = 时间变量.Hour + (时间变量.DayOfYear - 1) * 24 + (时间变量.Year - 2000) * 365 * 24
 
                             ListView_ZiYuan.Items(i).SubItems(3).Text = 小时 & ":" & 分秒
                             ' Writes the decremented ticks back for the next tick.

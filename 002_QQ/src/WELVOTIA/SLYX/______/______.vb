@@ -165,12 +165,12 @@ Module 全局变量函数
                 Next
                 If 组 Is Nothing Then
                     新行 = New ListViewItem(值)
-                    ' The list receives a clone, so the returned 新行 is a separate object that is
-                    ' not in the list.
-                    ListView_目标.Items.Add(新行.Clone)
+                    ' The list receives a clone, and that clone is what is returned, so the
+                    ' caller's changes show in the list.
+                    新行 = ListView_目标.Items.Add(新行.Clone)
                 Else
                     新行 = New ListViewItem(值, 组)
-                    ListView_目标.Items.Add(新行.Clone)
+                    新行 = ListView_目标.Items.Add(新行.Clone)
                 End If
             End If
         Catch ex As Exception
