@@ -135,14 +135,15 @@ Module 全局变量函数
     End Function
 
     ''' <summary>
-    ''' Adds a clone of each source item to the target, so neither list shares item objects. An
-    ''' exception stops copying partway. The target is returned without a declared type, so it comes
+    ''' Adds a copy of each source item's cells to the target, so neither list shares item objects.
+    ''' Mono's Clone leaves the cells with the source item, and the target then draws only the
+    ''' first column, so the copy is built from the cells' text. An exception stops copying partway. The target is returned without a declared type, so it comes
     ''' back as Object.
     ''' </summary>
     Public Function 复制ListView(ByVal ListView_源 As ListView, ByVal ListView_目标 As ListView)
         Try
             For Each i As ListViewItem In ListView_源.Items
-                ListView_目标.Items.Add(i.Clone)
+                ListView_目标.Items.Add(New ListViewItem(i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(格) 格.Text).ToArray))
             Next
         Catch ex As Exception
 
@@ -165,12 +166,12 @@ Module 全局变量函数
                 Next
                 If 组 Is Nothing Then
                     新行 = New ListViewItem(值)
-                    ' The list receives a clone, and that clone is what is returned, so the
-                    ' caller's changes show in the list.
-                    新行 = ListView_目标.Items.Add(新行.Clone)
+                    ' The row itself goes into the list and is returned, so the caller's changes
+                    ' show in the list.
+                    ListView_目标.Items.Add(新行)
                 Else
                     新行 = New ListViewItem(值, 组)
-                    新行 = ListView_目标.Items.Add(新行.Clone)
+                    ListView_目标.Items.Add(新行)
                 End If
             End If
         Catch ex As Exception
