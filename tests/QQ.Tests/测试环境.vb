@@ -25,14 +25,13 @@ Public Class 测试环境
         Return New C_全局结构类.结构_城市信息 With {.cid = cid, .URL = 地址, .Cookie = Cookie}
     End Function
 
-    ''' <summary>Pumps messages until the worker's run has been shown.</summary>
+    ''' <summary>Pumps messages until the worker's run has been shown (IsBusy turns False in that same message).</summary>
     Public Shared Sub 等待(ByVal worker As ComponentModel.BackgroundWorker)
         Dim 开始 As Date = Now
         While worker.IsBusy AndAlso (Now - 开始).TotalSeconds < 20
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         End While
-        Application.DoEvents()
     End Sub
 
     ''' <summary>Calls a control's private event handler as its event would.</summary>

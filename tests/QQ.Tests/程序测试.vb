@@ -42,6 +42,21 @@ Public Class 程序测试
     End Sub
 
     <Fact>
+    Public Sub 城市刷新_页面未登陆_显示状态不抛出()
+        Dim 城市 As C_全局结构类.结构_城市信息
+        Using 服务器 As New 测试环境
+            城市 = 服务器.城市(1)
+            城市.Cookie = "sid=x"
+            Using 控件 As New U_建筑信息(城市)
+                环境.等待(控件.BackgroundWorker1)
+                Assert.Equal("当前状态：获取失败：未登陆", 控件.Label_ZhuangTai.Text)
+                Assert.Equal("获取失败", 控件.ListView_ZiYuan.Items(0).Text)
+                Assert.Equal(0, 控件.ListView_JZ_1.Items.Count)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 秒针_时钟升级和爆仓计时()
         Using 服务器 As New 测试环境, 控件 As New U_建筑信息(服务器.城市(1))
             控件.Timer_ShuaXin.Enabled = False
