@@ -137,7 +137,8 @@ Module 全局变量函数
     ''' <summary>
     ''' Adds a copy of each source item's cells to the target, so neither list shares item objects.
     ''' Mono's Clone leaves the cells with the source item, and the target then draws only the
-    ''' first column, so the copy is built from the cells' text. An exception stops copying partway. The target is returned without a declared type, so it comes
+    ''' first column, so the copy is built from the cells' text. An exception stops copying
+    ''' partway. The target is returned without a declared type, so it comes
     ''' back as Object.
     ''' </summary>
     Public Function 复制ListView(ByVal ListView_源 As ListView, ByVal ListView_目标 As ListView)
