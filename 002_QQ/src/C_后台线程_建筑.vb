@@ -89,7 +89,7 @@ Public Class C_后台线程_建筑
         Return Nothing
     End Function
 
-    Friend Shared Sub 报告(ByVal worker As BackgroundWorker, ByVal 状态 As String)
+    Private Shared Sub 报告(ByVal worker As BackgroundWorker, ByVal 状态 As String)
         worker.ReportProgress(0, New 返回值_进度 With {.B_当前状态 = 状态})
     End Sub
 
@@ -124,9 +124,9 @@ Public Class C_后台线程_建筑
 
     ''' <summary>One T a row, its fields taking the row's cells in order ("" for a missing cell).</summary>
     Private Shared Function 按列填充(Of T)(ByVal 行集 As List(Of String())) As T()
+        Dim 字段() As Reflection.FieldInfo = GetType(T).GetFields()
         Return 行集.Select(Function(行)
                              Dim 值 As ValueType = DirectCast(Activator.CreateInstance(GetType(T)), ValueType)
-                             Dim 字段() As Reflection.FieldInfo = GetType(T).GetFields()
                              For i As Integer = 0 To 字段.Length - 1
                                  字段(i).SetValue(值, If(i < 行.Length, 行(i), ""))
                              Next
