@@ -92,13 +92,13 @@ Public Class 网络测试
 
     <Fact>
     Public Sub 软件升级_查询版本_经代理读标题()
-        Dim 页面 As String = "<title>天气预报显示助手 2.31 下载</title>"
+        Dim 页面 As String = "<title>天气预报显示助手-PC版 7.25 绿色版</title>"
         Dim 原代理 As IWebProxy = WebRequest.DefaultWebProxy
         Using 服务器 As New 测试服务器(Sub(请求) 测试服务器.写入(请求, "text/html", Encoding.Default.GetBytes(页面)), "*")
             WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & 服务器.端口)
             Try
                 Dim 升级 As New 软件升级
-                Assert.Equal({"成功", "2.31"}, 升级.查询版本("3", "9", "天气预报显示助手"))
+                Assert.Equal({"成功", "7.25"}, 升级.查询版本("3", "9", "天气预报显示助手-PC版"))
                 Assert.Equal({"无内容", ""}, 升级.查询版本("3", "9", "别的软件"))
                 Assert.Empty(升级.查询版本("1", "9", "天气预报显示助手-PC版"))
                 Assert.Empty(升级.查询版本("2", "9", "天气预报显示助手-PC版"))

@@ -29,9 +29,9 @@ Public Class 软件升级
                         查询信息.Add("无内容")
                         查询信息.Add("")
                     Else
-                        ' Mid returns fewer than four characters near the end of the text. Trim
-                        ' removes surrounding spaces.
-                        Dim 版本号 As String = Trim(Mid(网页数据, 位置 + 16, 4))
+                        ' The version starts after the name and one separator. Mid returns fewer
+                        ' than four characters near the end of the text. Trim removes spaces.
+                        Dim 版本号 As String = Trim(Mid(网页数据, 位置 + Len("<title>" & 项目名) + 1, 4))
                         查询信息.Add("成功")
                         查询信息.Add(版本号)
                     End If
