@@ -88,6 +88,7 @@ Public Class 网络测试
         Dim 内容 As String = File.ReadAllText(Directory.GetFiles(目录)(0))
         Assert.Contains("x@b.cn", 内容)
         Assert.Contains("y@b.cn", 内容)
+        Assert.Throws(Of FormatException)(Function() 邮件.定义邮件内容("me@a.cn", {"x@b.cn", "不是地址"}, "主题", "正文"))
     End Sub
 
     <Fact>

@@ -42,8 +42,8 @@ Public Class 电子邮件
     ''' <remarks></remarks>
     Public Function 定义邮件内容(ByVal 发件人地址 As String, ByVal 收件人地址() As String, Optional ByVal 主题 As String = "", Optional ByVal 正文 As String = "", Optional ByVal 正文是否为Html格式 As Boolean = True) As MailMessage
         Dim message As New MailMessage()
-        ' If a step fails, the remaining fields keep their defaults and the partly filled message
-        ' is still returned.
+        ' A malformed address throws its FormatException to the caller, so no partly filled
+        ' message is returned.
         Try
             message.From = New MailAddress(发件人地址)
             Dim i As Integer
@@ -58,7 +58,7 @@ Public Class 电子邮件
             message.IsBodyHtml = 正文是否为Html格式       '是否为HTML格式
             message.Priority = MailPriority.Normal ' 优先级
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return message
