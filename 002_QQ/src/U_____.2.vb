@@ -258,7 +258,8 @@ Public Class U_建筑信息
 
     ''' <summary>
     ''' Runs on a pool thread, so it must not touch controls. CountWords gets the worker for
-    ''' progress reports and e for the result that RunWorkerCompleted casts to 返回值_结束.
+    ''' progress reports and e for the result that RunWorkerCompleted casts to 返回值_结束. An
+    ''' exception is passed on, so RunWorkerCompleted shows it from e.Error.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
@@ -269,7 +270,7 @@ Public Class U_建筑信息
             Xre.CountWords(BackgroundWorker1, e)
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>

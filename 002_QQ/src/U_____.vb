@@ -102,8 +102,8 @@ Public Class U_军情信息
     End Function
 
     ''' <summary>
-    ''' Runs on the worker thread; exceptions caught here are swallowed, so RunWorkerCompleted sees
-    ''' no Error and handles the run as a normal completion with whatever e.Result holds.
+    ''' Runs on the worker thread; an exception is passed on, so RunWorkerCompleted sees it in
+    ''' e.Error and shows the failure instead of taking the run as a success.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
@@ -114,7 +114,7 @@ Public Class U_军情信息
             子线程 = CType(e.Argument, C_后台线程_军情)
             子线程.CountWords(worker, e)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 

@@ -91,6 +91,21 @@ Public Class 程序测试
     End Sub
 
     <Fact>
+    Public Sub 后台出错_显示失败_不当作成功()
+        Using 城市 As New U_建筑信息, 军情 As New U_军情信息
+            ' With no job handed in, the run throws on the worker thread.
+            城市.BackgroundWorker1.RunWorkerAsync(Nothing)
+            环境.等待(城市.BackgroundWorker1)
+            Assert.StartsWith("错误：", 城市.Label_ZhuangTai.Text)
+            敌对军队警报 = False
+            军情.BackgroundWorker1.RunWorkerAsync(Nothing)
+            环境.等待(军情.BackgroundWorker1)
+            Assert.Equal("当前状态：获取失败", 军情.Label_ZhuangTai.Text)
+            Assert.False(敌对军队警报)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 获取代码并验证_分类页面()
         Dim 目录 As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString)
         IO.Directory.CreateDirectory(目录)
