@@ -153,8 +153,12 @@ Public Class U_建筑信息
 
                     剩余时间 = (库容量 - 资源数量) / 产量
                     ' Remaining hours until full, from capacity minus stock divided by hourly
-                    ' output. Zero or less means storage is already full.
-                    If 剩余时间 > 0 Then
+                    ' output. Zero or less means storage is already full. With no output and
+                    ' room left, storage never fills: both cells stay empty and the row is left alone.
+                    If 产量 = 0 And 剩余时间 > 0 Then
+                        ListView_ZiYuan.Items(i).SubItems.Add("")
+                        ListView_ZiYuan.Items(i).SubItems.Add("")
+                    ElseIf 剩余时间 > 0 Then
                         ' The countdown is kept as an offset after this baseline. For example,
                         ' capacity 10000, stock 7000 and output 1500 give 2.0 hours, stored as
                         ' 02:00:00 past the baseline.

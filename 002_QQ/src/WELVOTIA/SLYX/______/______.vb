@@ -52,9 +52,9 @@ Module 全局变量函数
             ' part of a number. For example, "-4.5" yields 4 and 5.
             Dim r As Regex = New Regex("\d+")
             For Each i As Match In r.Matches(字符串)
-                ' A run too large for Integer makes Parse throw. The empty Catch then ends the
+                ' A run too large for Long makes Parse throw. The empty Catch then ends the
                 ' loop, keeping only the numbers found before it.
-                Dim s As Integer = Integer.Parse(i.Groups(0).Value)
+                Dim s As Long = Long.Parse(i.Groups(0).Value)
                 返回变量.Add(s)
             Next
         Catch ex As Exception
