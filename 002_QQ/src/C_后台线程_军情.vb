@@ -17,7 +17,7 @@ Public Class C_后台线程_军情
         Public ListView_军情 As ListView
     End Structure
 
-    Public Sub CountWords(ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs)
+    Public Sub 获取数据(ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs)
         Dim 结果 As New 返回值_结束 With {.ListView_军情 = New ListView}
         报告(worker, "正在读取军情")
         Dim 代码 As C_全局结构类.结构_网站代码 = 获取代码并验证(城市信息.URL & "march.php", 城市信息.Cookie)

@@ -26,7 +26,7 @@ Public Class C_后台线程_建筑
         Public 英雄详细数据 As C_英雄信息类.结构_英雄详细数据()
     End Structure
 
-    Public Sub CountWords(ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs)
+    Public Sub 获取数据(ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs)
         Dim 结果 As New 返回值_结束
         结果.服务器 = 城市信息
         Dim 城市页 As String = 获取页面(worker, "city.php", "正在读取城市资料")

@@ -112,7 +112,7 @@ Public Class U_军情信息
 
             Dim 子线程 As C_后台线程_军情
             子线程 = CType(e.Argument, C_后台线程_军情)
-            子线程.CountWords(worker, e)
+            子线程.获取数据(worker, e)
         Catch ex As Exception
             Throw
         End Try

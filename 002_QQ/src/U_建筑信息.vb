@@ -261,7 +261,7 @@ Public Class U_建筑信息
     End Sub
 
     ''' <summary>
-    ''' Runs on a pool thread, so it must not touch controls. CountWords gets the worker for
+    ''' Runs on a pool thread, so it must not touch controls. 获取数据 gets the worker for
     ''' progress reports and e for the result that RunWorkerCompleted casts to 返回值_结束. An
     ''' exception is passed on, so RunWorkerCompleted shows it from e.Error.
     ''' </summary>
@@ -271,7 +271,7 @@ Public Class U_建筑信息
             Dim BackgroundWorker1 As System.ComponentModel.BackgroundWorker = DirectCast(sender, System.ComponentModel.BackgroundWorker)
             Dim Xre As C_后台线程_建筑 = (e.Argument)
 
-            Xre.CountWords(BackgroundWorker1, e)
+            Xre.获取数据(BackgroundWorker1, e)
 
         Catch ex As Exception
             Throw
