@@ -160,8 +160,6 @@ Public Class U_军情信息
     Private Function 显示返回数据(返回值 As C_后台线程_军情.返回值_结束)
         Try
 
-            返回值 = 返回值
-
             全局变量函数.复制ListView(返回值.ListView_军情, Me.ListView_JunQing)
 
             Me.Timer_ShuaXin.Enabled = True

@@ -165,8 +165,6 @@ Public Class U_建筑信息
                         Dim 临时时间 As Date = New DateTime(2000, 1, 1, 0, 0, 0)
                         临时时间 = 临时时间.AddHours(剩余时间)
 
-                        剩余时间 = 剩余时间
-
                         ' Cell 3 is what the 爆仓计时 column shows: whole hours, then minutes and
                         ' seconds, so 2.5 hours reads "2:30:00".
                         ListView_ZiYuan.Items(i).SubItems.Add(Fix(剩余时间) & ":" & 临时时间.ToString("mm':'ss"))
@@ -244,14 +242,14 @@ Public Class U_建筑信息
             BackgroundWorker1.WorkerSupportsCancellation = True
 
             ' Each run gets a new worker object carrying the current city record.
-            Dim Xre As New C_后台线程_建筑
-            Xre.城市信息 = B_帐号信息
+            Dim 子线程 As New C_后台线程_建筑
+            子线程.城市信息 = B_帐号信息
 
             ' A busy worker means a run is in progress; the request is dropped, not queued.
             If BackgroundWorker1.IsBusy Then
 
             Else
-                BackgroundWorker1.RunWorkerAsync(Xre)
+                BackgroundWorker1.RunWorkerAsync(子线程)
             End If
 
         Catch ex As Exception
@@ -267,11 +265,10 @@ Public Class U_建筑信息
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
-            ' A local with the field's name, taken from sender.
-            Dim BackgroundWorker1 As System.ComponentModel.BackgroundWorker = DirectCast(sender, System.ComponentModel.BackgroundWorker)
-            Dim Xre As C_后台线程_建筑 = (e.Argument)
+            Dim worker As System.ComponentModel.BackgroundWorker = DirectCast(sender, System.ComponentModel.BackgroundWorker)
+            Dim 子线程 As C_后台线程_建筑 = e.Argument
 
-            Xre.获取数据(BackgroundWorker1, e)
+            子线程.获取数据(worker, e)
 
         Catch ex As Exception
             Throw
@@ -284,10 +281,10 @@ Public Class U_建筑信息
         Try
             ' The progress payload must be a 返回值_进度, or the cast fails and the update is silently
             ' skipped.
-            Dim Xre As C_后台线程_建筑.返回值_进度 = e.UserState
-            Label_ZhuangTai.Text = "当前状态：" & Xre.B_当前状态
+            Dim 返回值 As C_后台线程_建筑.返回值_进度 = e.UserState
+            Label_ZhuangTai.Text = "当前状态：" & 返回值.B_当前状态
             ' Also publishes the status to the global module for other parts of the program.
-            QQ丝路英雄辅助工具.WELVOTIA.SLYX.全局变量函数.全局变量函数.当前状态 = "当前状态：" & Xre.B_当前状态
+            全局变量函数.当前状态 = "当前状态：" & 返回值.B_当前状态
         Catch ex As Exception
 
         End Try
@@ -308,7 +305,6 @@ Public Class U_建筑信息
                     Label_ZhuangTai.Text = "用户取消操作"
                 End If
             Else
-                Dim Xre As New C_后台线程_建筑.返回值_结束
                 ' The result replaces the stored data before display, because 显示返回数据 reads only
                 ' B_数据库.
                 B_数据库 = e.Result
@@ -332,22 +328,22 @@ Public Class U_建筑信息
             Dim ZYSJ As C_后台线程_建筑.返回值_结束 = B_数据库
 
             If True Then
-                Dim listitem As ListViewGroup
+                Dim 分组 As ListViewGroup
                 ' The group's key and header are the same text.
-                listitem = ListView_JiBen.Groups.Add("用户信息", "用户信息")
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.城主名称}, listitem)
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.声望}, listitem)
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.排名}, listitem)
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.官职}, listitem)
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.关系}, listitem)
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.联盟}, listitem)
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.职位}, listitem)
-                listitem = ListView_JiBen.Groups.Add("当前城市", "当前城市")
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.当前城市名称}, listitem)
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.当前城市坐标}, listitem)
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.当前城市地形}, listitem)
+                分组 = ListView_JiBen.Groups.Add("用户信息", "用户信息")
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.城主名称}, 分组)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.声望}, 分组)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.排名}, 分组)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.官职}, 分组)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.关系}, 分组)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.联盟}, 分组)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.职位}, 分组)
+                分组 = ListView_JiBen.Groups.Add("当前城市", "当前城市")
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.当前城市名称}, 分组)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.当前城市坐标}, 分组)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {ZYSJ.帐号基本数据.当前城市地形}, 分组)
 
-                全局变量函数.ListView_赋值(ListView_JiBen, New String() {"编号：" & ZYSJ.服务器.cid}, listitem)
+                全局变量函数.ListView_赋值(ListView_JiBen, New String() {"编号：" & ZYSJ.服务器.cid}, 分组)
             End If
 
             ' A failed resource fetch leaves one "获取失败" row whose single cell the tick loop cannot
@@ -410,48 +406,48 @@ Public Class U_建筑信息
 
             If True Then
                 With ZYSJ
-                    Dim listitem As ListViewGroup
+                    Dim 分组 As ListViewGroup
 
                     ' All four infantry, cavalry, archer and mystic families share this one group.
-                    listitem = ListView_BingLi.Groups.Add("攻击兵种", "攻击兵种")
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.B1_朴刀兵.兵种名称, .兵力数据.B1_朴刀兵.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.B2_铁枪兵.兵种名称, .兵力数据.B2_铁枪兵.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.B3_近卫军.兵种名称, .兵力数据.B3_近卫军.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.B4_金甲武士.兵种名称, .兵力数据.B4_金甲武士.兵种数量}, listitem)
+                    分组 = ListView_BingLi.Groups.Add("攻击兵种", "攻击兵种")
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.B1_朴刀兵.兵种名称, .兵力数据.B1_朴刀兵.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.B2_铁枪兵.兵种名称, .兵力数据.B2_铁枪兵.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.B3_近卫军.兵种名称, .兵力数据.B3_近卫军.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.B4_金甲武士.兵种名称, .兵力数据.B4_金甲武士.兵种数量}, 分组)
 
 
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.Q1_轻骑兵.兵种名称, .兵力数据.Q1_轻骑兵.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.Q2_骑射兵.兵种名称, .兵力数据.Q2_骑射兵.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.Q3_重骑兵.兵种名称, .兵力数据.Q3_重骑兵.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.Q4_虎贲骑士.兵种名称, .兵力数据.Q4_虎贲骑士.兵种数量}, listitem)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.Q1_轻骑兵.兵种名称, .兵力数据.Q1_轻骑兵.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.Q2_骑射兵.兵种名称, .兵力数据.Q2_骑射兵.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.Q3_重骑兵.兵种名称, .兵力数据.Q3_重骑兵.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.Q4_虎贲骑士.兵种名称, .兵力数据.Q4_虎贲骑士.兵种数量}, 分组)
 
 
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.G1_短弓兵.兵种名称, .兵力数据.G1_短弓兵.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.G2_长弓兵.兵种名称, .兵力数据.G2_长弓兵.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.G3_神弓兵.兵种名称, .兵力数据.G3_神弓兵.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.G4_神火铳兵.兵种名称, .兵力数据.G4_神火铳兵.兵种数量}, listitem)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.G1_短弓兵.兵种名称, .兵力数据.G1_短弓兵.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.G2_长弓兵.兵种名称, .兵力数据.G2_长弓兵.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.G3_神弓兵.兵种名称, .兵力数据.G3_神弓兵.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.G4_神火铳兵.兵种名称, .兵力数据.G4_神火铳兵.兵种数量}, 分组)
 
 
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.S1_方士.兵种名称, .兵力数据.S1_方士.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.S2_通神语者.兵种名称, .兵力数据.S2_通神语者.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.S3_神算星官.兵种名称, .兵力数据.S3_神算星官.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.S4_兵阴阳家.兵种名称, .兵力数据.S4_兵阴阳家.兵种数量}, listitem)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.S1_方士.兵种名称, .兵力数据.S1_方士.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.S2_通神语者.兵种名称, .兵力数据.S2_通神语者.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.S3_神算星官.兵种名称, .兵力数据.S3_神算星官.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.S4_兵阴阳家.兵种名称, .兵力数据.S4_兵阴阳家.兵种数量}, 分组)
 
-                    listitem = ListView_BingLi.Groups.Add("攻城器械", "攻城器械")
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.J1_攻城弩.兵种名称, .兵力数据.J1_攻城弩.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.J2_冲撞车.兵种名称, .兵力数据.J2_冲撞车.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.J3_云梯车.兵种名称, .兵力数据.J3_云梯车.兵种数量}, listitem)
+                    分组 = ListView_BingLi.Groups.Add("攻城器械", "攻城器械")
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.J1_攻城弩.兵种名称, .兵力数据.J1_攻城弩.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.J2_冲撞车.兵种名称, .兵力数据.J2_冲撞车.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.J3_云梯车.兵种名称, .兵力数据.J3_云梯车.兵种数量}, 分组)
 
-                    listitem = ListView_BingLi.Groups.Add("其他兵种", "其他兵种")
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.斥候.兵种名称, .兵力数据.斥候.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.辎重队.兵种名称, .兵力数据.辎重队.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.随军大夫.兵种名称, .兵力数据.随军大夫.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.回收队.兵种名称, .兵力数据.回收队.兵种数量}, listitem)
-                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.开荒队.兵种名称, .兵力数据.开荒队.兵种数量}, listitem)
+                    分组 = ListView_BingLi.Groups.Add("其他兵种", "其他兵种")
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.斥候.兵种名称, .兵力数据.斥候.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.辎重队.兵种名称, .兵力数据.辎重队.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.随军大夫.兵种名称, .兵力数据.随军大夫.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.回收队.兵种名称, .兵力数据.回收队.兵种数量}, 分组)
+                    全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.开荒队.兵种名称, .兵力数据.开荒队.兵种数量}, 分组)
 
                     ' The catch-all entry is listed only when it holds troops.
                     If .兵力数据.未知兵种.兵种数量 > 0 Then
-                        全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.未知兵种.兵种名称, .兵力数据.未知兵种.兵种数量}, listitem)
+                        全局变量函数.ListView_赋值(ListView_BingLi, New String() {.兵力数据.未知兵种.兵种名称, .兵力数据.未知兵种.兵种数量}, 分组)
                     End If
                 End With
             End If
