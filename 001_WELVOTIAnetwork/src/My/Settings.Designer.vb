@@ -45,6 +45,3 @@ Namespace My
         End Property
     End Class
 End Namespace
-
-Friend Class MyNewClass
-End Class

@@ -146,9 +146,7 @@ Public Class 网页相关
     Public Function 以指定编码读取流(ByVal resStream As System.IO.Stream, ByVal 编码 As Encoding) As String
         Try
             ' The reader is not disposed, so resStream stays open and the caller must close it.
-            Dim x_sr As New System.IO.StreamReader(resStream, 编码)
-            Dim x_HtmlCode As String = x_sr.ReadToEnd
-            Return x_HtmlCode
+            Return New System.IO.StreamReader(resStream, 编码).ReadToEnd
         Catch ex As Exception
             Return Nothing
         End Try
@@ -220,7 +218,7 @@ Public Class 网页相关
             Else
                 ' PostPara must already be URL-encoded. ContentLength counts GB2312 bytes, so "中文"
                 ' gives 4, not 2.
-                Dim responseData As Byte() = System.Text.Encoding.GetEncoding("GB2312").GetBytes(PostPara)
+                Dim postData As Byte() = System.Text.Encoding.GetEncoding("GB2312").GetBytes(PostPara)
                 myHttpWebRequest.Method = "POST"
                 myHttpWebRequest.AllowWriteStreamBuffering = True
                 myHttpWebRequest.UserAgent = "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.0)"
@@ -230,11 +228,11 @@ Public Class 网页相关
                 ' HttpWebRequest's defaults.
                 myHttpWebRequest.Timeout = 20000
                 myHttpWebRequest.ContentType = "application/x-www-form-urlencoded"
-                myHttpWebRequest.ContentLength = responseData.Length
+                myHttpWebRequest.ContentLength = postData.Length
                 ' ContentLength must be set before the request stream is opened, and exactly that
                 ' many bytes must be written.
                 requestStream = myHttpWebRequest.GetRequestStream()
-                requestStream.Write(responseData, 0, responseData.Length)
+                requestStream.Write(postData, 0, postData.Length)
                 requestStream.Close()
             End If
 
@@ -315,8 +313,7 @@ Public Class 网页相关
                 bytesIn = stream.Read(inData, 0, inChanne)
             End While
             ' Each byte was boxed into the ArrayList and is unboxed back into a Byte array here.
-            Dim outByte As Byte() = CType(DateByteArray.ToArray(Type.GetType("System.Byte")), Byte())
-            Return outByte
+            Return CType(DateByteArray.ToArray(GetType(Byte)), Byte())
         Catch ex As Exception
             Return Nothing
         End Try
@@ -349,8 +346,6 @@ Public Class 网页相关
                 Case "image/png"
                     格式名 = "图片"
                 Case "image/bmp"
-                    格式名 = "图片"
-                Case "image/png"
                     格式名 = "图片"
                 Case "text/plain"
                     格式名 = "字符串"
@@ -426,7 +421,6 @@ Public Class 网页相关
             ' "a=1;;b=2" becomes "a=1,b=2".
             Dim strg As String = New Regex(";+").Replace(Cookie, ",")
             strg = strg.Replace(vbCrLf, "")
-            Dim strs() As String = strg.Split(New String() {","}, StringSplitOptions.RemoveEmptyEntries)
             Dim mycookieContainer As CookieContainer = New CookieContainer
             ' The cookies take their domain and path from URI. Malformed input makes the function
             ' return Nothing.
