@@ -107,10 +107,9 @@ Module 全局变量函数
         Dim 返回变量 As String() = {}
         Try
             Dim 返回数组 As String()
-            Dim RE As System.Text.RegularExpressions.Regex
-            Dim mc As System.Text.RegularExpressions.MatchCollection
+            Dim RE As Regex
+            Dim mc As MatchCollection
             Dim patt As String
-            Dim ops As Integer
 
             ' Matches an opening tag with any attributes, then characters, then the closing tag. A
             ' "<" is allowed unless followed by an optional "/", the tag name and ">". So with 标签
@@ -118,8 +117,7 @@ Module 全局变量函数
             ' "<td><b>b</b></td>". Matching is case-sensitive, and the tag name goes into the
             ' pattern unescaped.
             patt = "<" & 标签 & "[^>]*>([^<]|<(?!/?" & 标签 & ">))*</" & 标签 & ">"
-            ops = System.Text.RegularExpressions.RegexOptions.Compiled
-            RE = New System.Text.RegularExpressions.Regex(patt, CType(ops, System.Text.RegularExpressions.RegexOptions))
+            RE = New Regex(patt, RegexOptions.Compiled)
             mc = RE.Matches(代码)
             If mc.Count > 0 Then
                 ReDim 返回数组(mc.Count - 1)
@@ -349,9 +347,6 @@ Module 全局变量函数
                         返回变量.代码判断 = C_全局结构类.枚举_代码判断.服务器爆满
                     Else
                         返回变量.代码判断 = C_全局结构类.枚举_代码判断.正常
-                        If 返回变量.CookieHeader.IndexOf("user_army") >= 0 Then
-                            Dim wein As Integer = 0
-                        End If
                     End If
                 End If
             End If
