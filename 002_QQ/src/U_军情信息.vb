@@ -106,16 +106,12 @@ Public Class U_军情信息
     ''' e.Error and shows the failure instead of taking the run as a success.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Try
-            Dim worker As BackgroundWorker
-            worker = CType(sender, BackgroundWorker)
+        Dim worker As BackgroundWorker
+        worker = CType(sender, BackgroundWorker)
 
-            Dim 子线程 As C_后台线程_军情
-            子线程 = CType(e.Argument, C_后台线程_军情)
-            子线程.获取数据(worker, e)
-        Catch ex As Exception
-            Throw
-        End Try
+        Dim 子线程 As C_后台线程_军情
+        子线程 = CType(e.Argument, C_后台线程_军情)
+        子线程.获取数据(worker, e)
     End Sub
 
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged

@@ -264,15 +264,10 @@ Public Class U_建筑信息
     ''' exception is passed on, so RunWorkerCompleted shows it from e.Error.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Try
-            Dim worker As System.ComponentModel.BackgroundWorker = DirectCast(sender, System.ComponentModel.BackgroundWorker)
-            Dim 子线程 As C_后台线程_建筑 = e.Argument
+        Dim worker As System.ComponentModel.BackgroundWorker = DirectCast(sender, System.ComponentModel.BackgroundWorker)
+        Dim 子线程 As C_后台线程_建筑 = e.Argument
 
-            子线程.获取数据(worker, e)
-
-        Catch ex As Exception
-            Throw
-        End Try
+        子线程.获取数据(worker, e)
     End Sub
     ''' <summary>
     ''' Raised on the UI thread, so labels can be set here.

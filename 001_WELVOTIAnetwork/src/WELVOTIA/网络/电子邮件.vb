@@ -44,22 +44,18 @@ Public Class 电子邮件
         Dim message As New MailMessage()
         ' A malformed address throws its FormatException to the caller, so no partly filled
         ' message is returned.
-        Try
-            message.From = New MailAddress(发件人地址)
-            Dim i As Integer
-            ' Recipients are added in array order. An empty array gives a message with no
-            ' recipients.
-            For i = 0 To 收件人地址.Length - 1
-                message.To.Add(收件人地址(i))
-            Next
-            message.Subject = 主题
-            message.Body = 正文
-            message.BodyEncoding = System.Text.Encoding.UTF8 ' 正文编码
-            message.IsBodyHtml = 正文是否为Html格式       '是否为HTML格式
-            message.Priority = MailPriority.Normal ' 优先级
-        Catch ex As Exception
-            Throw
-        End Try
+        message.From = New MailAddress(发件人地址)
+        Dim i As Integer
+        ' Recipients are added in array order. An empty array gives a message with no
+        ' recipients.
+        For i = 0 To 收件人地址.Length - 1
+            message.To.Add(收件人地址(i))
+        Next
+        message.Subject = 主题
+        message.Body = 正文
+        message.BodyEncoding = System.Text.Encoding.UTF8 ' 正文编码
+        message.IsBodyHtml = 正文是否为Html格式       '是否为HTML格式
+        message.Priority = MailPriority.Normal ' 优先级
 
         Return message
     End Function
